@@ -258,7 +258,6 @@ Partial Class Form1
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.CheckFileExists = True
         Me.SaveFileDialog1.Filter = "Files bmp 24bpp|*.bmp"
         Me.SaveFileDialog1.ValidateNames = False
         '

@@ -19,8 +19,7 @@ Public Class Form1
    Dim intopic As Boolean
 
    Public Sub BT_open_img_Click(sender As System.Object, e As System.EventArgs) Handles BT_open_img.Click
-       OpenFileDialog1.ShowDialog()
-       If OpenFileDialog1.FileName <> "" Then
+       If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
            bmp1 = New Bitmap(OpenFileDialog1.FileName)
            bmp2 = New Bitmap(OpenFileDialog1.FileName)
@@ -392,9 +391,8 @@ Public Class Form1
        SaveFileDialog1.Filter = "Bitmap Image|*.bmp"
        SaveFileDialog1.Title = "Save an Image File"
        SaveFileDialog1.FileName = savename
-       SaveFileDialog1.ShowDialog()
 
-       If SaveFileDialog1.FileName <> "" Then
+       If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
            bmp1.Save(SaveFileDialog1.FileName, _
            System.Drawing.Imaging.ImageFormat.Bmp)
        End If

@@ -265,6 +265,41 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
+   Public Sub J12_SaveWritesTheProcessedImageAsA24BitBmpUnderTheSuggestedNewName()
+       Dim path = Banded()
+       Using f = Opened(path)
+           f.Button1.PerformClick()
+           Answer(True)
+           f.Button2.PerformClick()
+       End Using
+       Dim saved = IO.Path.Combine(dir, "sky_cleaned.bmp")
+       Assert.Equal(24, IO.File.ReadAllBytes(saved)(28))
+       Using b As New Bitmap(saved)
+           AssertCleaned(path, b, True, False, {10, 10, 10}, {10, 10, 10})
+       End Using
+   End Sub
+
+   <Fact>
+   Public Sub CancelInTheFileDialogsChangesAndWritesNothing()
+       Dim path = Banded()
+       Using f = Shown()
+           Answer(False)
+           f.BT_open_img.PerformClick()
+           Assert.Null(f.PictureBox1.Image)
+           f.OpenFileDialog1.FileName = path
+           Answer(True)
+           f.BT_open_img.PerformClick()
+           f.Button1.PerformClick()
+           Answer(False)
+           f.BT_open_img.PerformClick()
+           AssertCleaned(path, f.PictureBox1.Image, True, False, {10, 10, 10}, {10, 10, 10})
+           Answer(False)
+           f.Button2.PerformClick()
+       End Using
+       Assert.False(IO.File.Exists(IO.Path.Combine(dir, "sky_cleaned.bmp")))
+   End Sub
+
+   <Fact>
    Public Sub J13_QuitClosesTheWindow()
        Dim f = Shown()
        f.Button3.PerformClick()
