@@ -1,7 +1,12 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class Form1Tests
+   Implements IDisposable
    Private dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "hvpr" & Guid.NewGuid().ToString("N"))
+
+   Public Sub Dispose() Implements IDisposable.Dispose
+       If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
+   End Sub
 
    ''' <summary>
    ''' A 24-bit BMP of w x h pixels whose channel c (0 R, 1 G, 2 B) at x, y is v(x, y, c).
