@@ -100,9 +100,20 @@ Public Class Form1Tests
        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
    End Sub
 
-   Private Shared Sub SetBoxes(f As Form1, th() As Integer, off() As Integer)
-       f.TB_R.Text = th(0) : f.TB_G.Text = th(1) : f.TB_B.Text = th(2)
-       f.TB_off_R.Text = off(0) : f.TB_off_G.Text = off(1) : f.TB_off_B.Text = off(2)
+   ''' <summary>
+   ''' Opens the banded image, sets the mode and the boxes (Grey takes th(0) and off(0)), and
+   ''' checks Process against the rule.
+   ''' </summary>
+   Private Sub ProcessAndCheck(rows As Boolean, grey As Boolean, th() As Integer, off() As Integer)
+       Dim path = Banded()
+       Using f = Opened(path)
+           f.RB_Grey.Checked = grey
+           f.RadioButton2.Checked = Not rows
+           f.TB_R.Text = th(0) : f.TB_G.Text = th(1) : f.TB_B.Text = th(2) : f.TB_noir.Text = th(0)
+           f.TB_off_R.Text = off(0) : f.TB_off_G.Text = off(1) : f.TB_off_B.Text = off(2) : f.TB_offset.Text = off(0)
+           f.Button1.PerformClick()
+           AssertCleaned(path, f.PictureBox1.Image, rows, grey, th, off)
+       End Using
    End Sub
 
    <Fact>
@@ -137,48 +148,22 @@ Public Class Form1Tests
 
    <Fact>
    Public Sub J3_RgbRows()
-       Dim path = Banded()
-       Using f = Opened(path)
-           SetBoxes(f, {10, 8, 12}, {10, 1, 30})
-           f.Button1.PerformClick()
-           AssertCleaned(path, f.PictureBox1.Image, True, False, {10, 8, 12}, {10, 1, 30})
-       End Using
+       ProcessAndCheck(True, False, {10, 8, 12}, {10, 1, 30})
    End Sub
 
    <Fact>
    Public Sub J4_RgbColumns()
-       Dim path = Banded()
-       Using f = Opened(path)
-           SetBoxes(f, {10, 8, 12}, {10, 1, 30})
-           f.RadioButton2.Checked = True
-           f.Button1.PerformClick()
-           AssertCleaned(path, f.PictureBox1.Image, False, False, {10, 8, 12}, {10, 1, 30})
-       End Using
+       ProcessAndCheck(False, False, {10, 8, 12}, {10, 1, 30})
    End Sub
 
    <Fact>
    Public Sub J5_GreyRows()
-       Dim path = Banded()
-       Using f = Opened(path)
-           f.RB_Grey.Checked = True
-           f.TB_noir.Text = "9"
-           f.TB_offset.Text = "2"
-           f.Button1.PerformClick()
-           AssertCleaned(path, f.PictureBox1.Image, True, True, {9, 9, 9}, {2, 2, 2})
-       End Using
+       ProcessAndCheck(True, True, {9, 9, 9}, {2, 2, 2})
    End Sub
 
    <Fact>
    Public Sub J6_GreyColumns()
-       Dim path = Banded()
-       Using f = Opened(path)
-           f.RB_Grey.Checked = True
-           f.RadioButton2.Checked = True
-           f.TB_noir.Text = "9"
-           f.TB_offset.Text = "2"
-           f.Button1.PerformClick()
-           AssertCleaned(path, f.PictureBox1.Image, False, True, {9, 9, 9}, {2, 2, 2})
-       End Using
+       ProcessAndCheck(False, True, {9, 9, 9}, {2, 2, 2})
    End Sub
 
    <Fact>
