@@ -361,28 +361,28 @@ Public Class Form1
    End Sub
    Private Sub PictureBox1_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseClick
        If RB_RGB.Checked And Not CheckBox1.Checked Then
-           ' The threshold scrollbars accept only 1 to 209, as set in the designer. A mean
-           ' outside that range raises ArgumentOutOfRangeException before any processing runs.
-           HS_th_R.Value = moyR
-           HS_th_G.Value = moyG
-           HS_th_B.Value = moyB
+           ' The scrollbars accept only 1 to 209, as set in the designer, so they show the
+           ' nearest value in that range, while the boxes and the processing take the means.
+           HS_th_R.Value = Math.Min(Math.Max(moyR, HS_th_R.Minimum), HS_th_R.Maximum)
+           HS_th_G.Value = Math.Min(Math.Max(moyG, HS_th_G.Minimum), HS_th_G.Maximum)
+           HS_th_B.Value = Math.Min(Math.Max(moyB, HS_th_B.Minimum), HS_th_B.Maximum)
            TB_R.Text = moyR
            TB_G.Text = moyG
            TB_B.Text = moyB
            ' The offset defaults to half the sampled mean. For example, a mean of 20 gives
            ' threshold 20 and offset 10.
-           HS_off_R.Value = moyR \ 2
-           HS_off_G.Value = moyG \ 2
-           HS_off_B.Value = moyB \ 2
+           HS_off_R.Value = Math.Min(Math.Max(moyR \ 2, HS_off_R.Minimum), HS_off_R.Maximum)
+           HS_off_G.Value = Math.Min(Math.Max(moyG \ 2, HS_off_G.Minimum), HS_off_G.Maximum)
+           HS_off_B.Value = Math.Min(Math.Max(moyB \ 2, HS_off_B.Minimum), HS_off_B.Maximum)
            TB_off_R.Text = moyR \ 2
            TB_off_G.Text = moyG \ 2
            TB_off_B.Text = moyB \ 2
            extraction_trame_RVB()
        End If
        If Not RB_RGB.Checked And Not CheckBox1.Checked Then
-           HS_noir.Value = moy
+           HS_noir.Value = Math.Min(Math.Max(moy, HS_noir.Minimum), HS_noir.Maximum)
            TB_noir.Text = moy
-           HS_offset.Value = moy \ 2
+           HS_offset.Value = Math.Min(Math.Max(moy \ 2, HS_offset.Minimum), HS_offset.Maximum)
            TB_offset.Text = moy \ 2
            extraction_trame()
        End If

@@ -251,6 +251,15 @@ Public Class Form1Tests
                    AssertCleaned(path, f.PictureBox1.Image, True, False, {10, 40, 70}, {5, 20, 35})
                End If
            End Using
+           ' A black background gives means of 0, below the scroll bars' range.
+           Using f = Opened(MakeBmp("d.bmp", 12, 12, Function(x, y, c) 0))
+               f.RB_Grey.Checked = grey
+               f.CheckBox1.Checked = False
+               Dim e As New MouseEventArgs(MouseButtons.Left, 1, 6, 6, 0)
+               Raise(f.PictureBox1, "OnMouseMove", e)
+               Raise(f.PictureBox1, "OnMouseClick", e)
+               Assert.Equal({"0", "0"}, If(grey, {f.TB_noir.Text, f.TB_offset.Text}, {f.TB_R.Text, f.TB_off_B.Text}))
+           End Using
        Next
    End Sub
 
