@@ -37,9 +37,10 @@ Public Class Form1
            TB_nom_fichier.Text = OpenFileDialog1.FileName
            TB_largeur.Text = bmp1.Width
            TB_hauteur.Text = bmp1.Height
-           ' The path is lowercased so that Replace finds ".bmp" whatever its original case. This
-           ' also lowercases the whole suggested path.
-           savename = LCase(OpenFileDialog1.FileName)
+           ' The extension becomes .bmp and the path is lowercased, so that Replace finds ".bmp"
+           ' whatever the original extension and case, and the suggested name is never the opened
+           ' file. This also lowercases the whole suggested path.
+           savename = LCase(System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, ".bmp"))
            savename = Replace(savename, ".bmp", "_cleaned.bmp")
            affiche(C24)
        End If

@@ -266,16 +266,21 @@ Public Class Form1Tests
    <Fact>
    Public Sub J12_SaveWritesTheProcessedImageAsA24BitBmpUnderTheSuggestedNewName()
        Dim path = Banded()
-       Using f = Opened(path)
-           f.Button1.PerformClick()
-           Answer(True)
-           f.Button2.PerformClick()
-       End Using
+       Dim dib = IO.Path.ChangeExtension(path, ".dib")
+       IO.File.Copy(path, dib)
        Dim saved = IO.Path.Combine(dir, "sky_cleaned.bmp")
-       Assert.Equal(24, IO.File.ReadAllBytes(saved)(28))
-       Using b As New Bitmap(saved)
-           AssertCleaned(path, b, True, False, {10, 10, 10}, {10, 10, 10})
-       End Using
+       For Each p In {path, dib}
+           Using f = Opened(p)
+               f.Button1.PerformClick()
+               Answer(True)
+               f.Button2.PerformClick()
+           End Using
+           Assert.Equal(24, IO.File.ReadAllBytes(saved)(28))
+           Using b As New Bitmap(saved)
+               AssertCleaned(path, b, True, False, {10, 10, 10}, {10, 10, 10})
+           End Using
+           IO.File.Delete(saved)
+       Next
    End Sub
 
    <Fact>
