@@ -294,7 +294,8 @@ Public Class Form1
    End Sub
    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
        ' RB_RGB chooses per-channel correction, and otherwise the single grey threshold and
-       ' offset are used.
+       ' offset are used. Until an image is opened, xx is 0 and there is nothing to process.
+       If xx = 0 Then Exit Sub
        If Not RB_RGB.Checked Then
            extraction_trame()
        Else
@@ -361,6 +362,7 @@ Public Class Form1
        Pan_moy.Location = New Point(PictureBox1.Location.X + e.X - 10, PictureBox1.Location.Y + e.Y + 25)
    End Sub
    Private Sub PictureBox1_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseClick
+       If xx = 0 Then Exit Sub
        If RB_RGB.Checked And Not CheckBox1.Checked Then
            ' The scrollbars accept only 1 to 209, as set in the designer, so they show the
            ' nearest value in that range, while the boxes and the processing take the means.

@@ -148,6 +148,10 @@ Public Class Form1Tests
 
    <Fact>
    Public Sub J3_RgbRows()
+       Using f = Shown()
+           f.Button1.PerformClick()
+           Assert.Null(f.PictureBox1.Image)
+       End Using
        ProcessAndCheck(True, False, {10, 8, 12}, {10, 1, 30})
    End Sub
 
@@ -233,6 +237,11 @@ Public Class Form1Tests
 
    <Fact>
    Public Sub J11_ClickTakesTheBackgroundAndProcesses()
+       Using f = Shown()
+           f.CheckBox1.Checked = False
+           Raise(f.PictureBox1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 6, 6, 0))
+           Assert.Null(f.PictureBox1.Image)
+       End Using
        Dim path = MakeBmp("k.bmp", 12, 12, Function(x, y, c) {10, 40, 70}(c))
        For Each grey In {False, True}
            Using f = Opened(path)
