@@ -21,6 +21,7 @@ Public Class Form1
    Public Sub BT_open_img_Click(sender As System.Object, e As System.EventArgs) Handles BT_open_img.Click
        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
+           Dim old1 As Bitmap = bmp1, old2 As Bitmap = bmp2
            bmp1 = New Bitmap(OpenFileDialog1.FileName)
            bmp2 = New Bitmap(OpenFileDialog1.FileName)
            xx = bmp1.Width
@@ -34,6 +35,7 @@ Public Class Form1
            ReDim tab1(bytes - 1) 'stockage de l'image
            Dim dataX(bytes / 3 - 1) As Byte
            Dim g As Graphics = Graphics.FromImage(bmp1)
+           g.Dispose()
            TB_nom_fichier.Text = OpenFileDialog1.FileName
            TB_largeur.Text = bmp1.Width
            TB_hauteur.Text = bmp1.Height
@@ -43,6 +45,9 @@ Public Class Form1
            savename = LCase(System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, ".bmp"))
            savename = Replace(savename, ".bmp", "_cleaned.bmp")
            affiche(C24)
+           ' The previous bitmaps are released once the new image is shown.
+           old1.Dispose()
+           old2.Dispose()
        End If
    End Sub
    ''' <summary>
