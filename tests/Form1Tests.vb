@@ -243,32 +243,29 @@ Public Class Form1Tests
            Assert.Null(f.PictureBox1.Image)
        End Using
        Dim path = MakeBmp("k.bmp", 12, 12, Function(x, y, c) {10, 40, 70}(c))
-       For Each grey In {False, True}
-           Using f = Opened(path)
-               f.RB_Grey.Checked = grey
-               f.CheckBox1.Checked = False
-               Dim e As New MouseEventArgs(MouseButtons.Left, 1, 6, 6, 0)
-               Raise(f.PictureBox1, "OnMouseMove", e)
-               Raise(f.PictureBox1, "OnMouseClick", e)
-               If grey Then
-                   Assert.Equal({"40", "20"}, {f.TB_noir.Text, f.TB_offset.Text})
-                   Assert.Equal({40, 20}, {f.HS_noir.Value, f.HS_offset.Value})
-                   AssertCleaned(path, f.PictureBox1.Image, True, True, {40, 40, 40}, {20, 20, 20})
-               Else
-                   Assert.Equal({"10", "40", "70", "5", "20", "35"}, {f.TB_R.Text, f.TB_G.Text, f.TB_B.Text, f.TB_off_R.Text, f.TB_off_G.Text, f.TB_off_B.Text})
-                   Assert.Equal({10, 40, 70, 5, 20, 35}, {f.HS_th_R.Value, f.HS_th_G.Value, f.HS_th_B.Value, f.HS_off_R.Value, f.HS_off_G.Value, f.HS_off_B.Value})
-                   AssertCleaned(path, f.PictureBox1.Image, True, False, {10, 40, 70}, {5, 20, 35})
-               End If
-           End Using
-           ' A black background gives means of 0, below the scroll bars' range.
-           Using f = Opened(MakeBmp("d.bmp", 12, 12, Function(x, y, c) 0))
-               f.RB_Grey.Checked = grey
-               f.CheckBox1.Checked = False
-               Dim e As New MouseEventArgs(MouseButtons.Left, 1, 6, 6, 0)
-               Raise(f.PictureBox1, "OnMouseMove", e)
-               Raise(f.PictureBox1, "OnMouseClick", e)
-               Assert.Equal({"0", "0"}, If(grey, {f.TB_noir.Text, f.TB_offset.Text}, {f.TB_R.Text, f.TB_off_B.Text}))
-           End Using
+       Dim dark = MakeBmp("d.bmp", 12, 12, Function(x, y, c) 0)
+       For Each p In {path, dark}
+           For Each grey In {False, True}
+               Using f = Opened(p)
+                   f.RB_Grey.Checked = grey
+                   f.CheckBox1.Checked = False
+                   Dim e As New MouseEventArgs(MouseButtons.Left, 1, 6, 6, 0)
+                   Raise(f.PictureBox1, "OnMouseMove", e)
+                   Raise(f.PictureBox1, "OnMouseClick", e)
+                   If p = dark Then
+                       ' A black background gives means of 0, below the scroll bars' range.
+                       Assert.Equal({"0", "0"}, If(grey, {f.TB_noir.Text, f.TB_offset.Text}, {f.TB_R.Text, f.TB_off_B.Text}))
+                   ElseIf grey Then
+                       Assert.Equal({"40", "20"}, {f.TB_noir.Text, f.TB_offset.Text})
+                       Assert.Equal({40, 20}, {f.HS_noir.Value, f.HS_offset.Value})
+                       AssertCleaned(path, f.PictureBox1.Image, True, True, {40, 40, 40}, {20, 20, 20})
+                   Else
+                       Assert.Equal({"10", "40", "70", "5", "20", "35"}, {f.TB_R.Text, f.TB_G.Text, f.TB_B.Text, f.TB_off_R.Text, f.TB_off_G.Text, f.TB_off_B.Text})
+                       Assert.Equal({10, 40, 70, 5, 20, 35}, {f.HS_th_R.Value, f.HS_th_G.Value, f.HS_th_B.Value, f.HS_off_R.Value, f.HS_off_G.Value, f.HS_off_B.Value})
+                       AssertCleaned(path, f.PictureBox1.Image, True, False, {10, 40, 70}, {5, 20, 35})
+                   End If
+               End Using
+           Next
        Next
    End Sub
 
