@@ -14,7 +14,7 @@ Public Class Form1
    Private bmp1 As New Bitmap(200, 200)
    Private bmp2 As New Bitmap(200, 200)
    Private bmpData1, bmpData2 As System.Drawing.Imaging.BitmapData
-   Private ptr1, prt2 As IntPtr
+   Private ptr1, ptr2 As IntPtr
    Dim savename, reponse As String
    Dim intopic As Boolean
 
@@ -55,7 +55,7 @@ Public Class Form1
    ''' C24 (4) matches no offset, so the image is copied unchanged.
    ''' </summary>
    Public Sub affiche(c As Object) 'display image on picturebox
-       Dim ptr1, prt2 As IntPtr
+       Dim ptr1, ptr2 As IntPtr
        Dim rect As New Rectangle(0, 0, xx, yy)
        Dim x, j As Integer
        ' Requesting Format24bppRgb gives a 3-bytes-per-pixel layout in the buffer, which all the
@@ -65,11 +65,11 @@ Public Class Form1
        ptr1 = bmpData1.Scan0
        bmpData2 = bmp2.LockBits(rect,
                        System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
-       prt2 = bmpData2.Scan0
+       ptr2 = bmpData2.Scan0
        ' The source is always bmp2, the untouched file, and the result goes to bmp1. Each run
        ' therefore starts from the original pixels, so pressing Process twice does not subtract
        ' twice.
-       System.Runtime.InteropServices.Marshal.Copy(prt2, tab1, 0, bytes)
+       System.Runtime.InteropServices.Marshal.Copy(ptr2, tab1, 0, bytes)
        ' Only 0, 1 and 2 select a channel. Any other value shows full colour.
        If c <> 4 Then
            For j = 0 To yy - 1
@@ -106,15 +106,15 @@ Public Class Form1
        seuil = TB_noir.Text
        offset = TB_offset.Text
        ReDim sum(yy)
-       Dim ptr1, prt2 As IntPtr
+       Dim ptr1, ptr2 As IntPtr
        Dim rect As New Rectangle(0, 0, xx, yy)
        bmpData1 = bmp1.LockBits(rect,
                        System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
        ptr1 = bmpData1.Scan0
        bmpData2 = bmp2.LockBits(rect,
                        System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
-       prt2 = bmpData2.Scan0
-       System.Runtime.InteropServices.Marshal.Copy(prt2, tab1, 0, bytes)
+       ptr2 = bmpData2.Scan0
+       System.Runtime.InteropServices.Marshal.Copy(ptr2, tab1, 0, bytes)
        xli = xx Mod 4
        Dim i, j As Integer
        If RadioButton1.Checked Then
@@ -185,15 +185,15 @@ Public Class Form1
        ofB = TB_off_B.Text
 
        ReDim sum(yy)
-       Dim ptr1, prt2 As IntPtr
+       Dim ptr1, ptr2 As IntPtr
        Dim rect As New Rectangle(0, 0, xx, yy)
        bmpData1 = bmp1.LockBits(rect,
                        System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
        ptr1 = bmpData1.Scan0
        bmpData2 = bmp2.LockBits(rect,
                        System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
-       prt2 = bmpData2.Scan0
-       System.Runtime.InteropServices.Marshal.Copy(prt2, tab1, 0, bytes)
+       ptr2 = bmpData2.Scan0
+       System.Runtime.InteropServices.Marshal.Copy(ptr2, tab1, 0, bytes)
        xli = xx Mod 4
        Dim i, j As Integer
        If RadioButton1.Checked Then
