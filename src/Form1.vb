@@ -71,7 +71,7 @@ Public Class Form1
        ' twice.
        System.Runtime.InteropServices.Marshal.Copy(ptr2, tab1, 0, bytes)
        ' Only 0, 1 and 2 select a channel. Any other value shows full colour.
-       If c <> 4 Then
+       If c <> C24 Then
            For j = 0 To yy - 1
                li = j * xx * 3 + (j * xli)
                Select Case c
