@@ -117,7 +117,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J1_StartOpensTheMainFormInRgbHorizontalWithHelp()
+   Public Sub StartOpensTheMainFormInRgbHorizontalWithHelp()
        Dim app As New Global.HVPR.My.MyApplication()
        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
        app.GetType().GetMethod("OnCreateMainForm", flags).Invoke(app, Nothing)
@@ -136,7 +136,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J2_OpenShowsTheImageAndItsSize()
+   Public Sub OpenShowsTheImageAndItsSize()
        Dim path = Banded()
        Using f = Opened(path)
            Assert.Equal(path, f.TB_nom_fichier.Text)
@@ -147,7 +147,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J3_RgbRows()
+   Public Sub ProcessRemovesRowBandingPerChannel()
        Using f = Shown()
            f.Button1.PerformClick()
            Assert.Null(f.PictureBox1.Image)
@@ -156,22 +156,22 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J4_RgbColumns()
+   Public Sub ProcessRemovesColumnBandingPerChannel()
        ProcessAndCheck(False, False, {10, 8, 12}, {10, 1, 30})
    End Sub
 
    <Fact>
-   Public Sub J5_GreyRows()
+   Public Sub ProcessRemovesRowBandingFromRed()
        ProcessAndCheck(True, True, {9, 9, 9}, {2, 2, 2})
    End Sub
 
    <Fact>
-   Public Sub J6_GreyColumns()
+   Public Sub ProcessRemovesColumnBandingFromRed()
        ProcessAndCheck(False, True, {9, 9, 9}, {2, 2, 2})
    End Sub
 
    <Fact>
-   Public Sub J7_ModeSwitchesPanelsAndEachRunStartsFromTheFile()
+   Public Sub ModeSwitchesPanelsAndEachRunStartsFromTheFile()
        Dim path = Banded()
        Using f = Opened(path)
            f.RB_Grey.Checked = True
@@ -189,7 +189,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J8_ScrollBarsFillTheirBoxesAndProcessUsesThem()
+   Public Sub ScrollBarsFillTheirBoxesAndProcessUsesThem()
        Dim path = Banded()
        Using f = Opened(path)
            Dim pairs = {(f.HS_th_R, f.TB_R), (f.HS_th_G, f.TB_G), (f.HS_th_B, f.TB_B), (f.HS_off_R, f.TB_off_R),
@@ -205,7 +205,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J9_FullImageZoomsAndUntickedShowsOneToOne()
+   Public Sub FullImageZoomsAndUntickedShowsOneToOne()
        Using f = Shown()
            f.CheckBox1.Checked = False
            Assert.Equal(PictureBoxSizeMode.Normal, f.PictureBox1.SizeMode)
@@ -215,7 +215,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J10_MouseReadsTheElevenByElevenMeansAtNormalSizeOnly()
+   Public Sub MouseReadsTheElevenByElevenMeansAtNormalSizeOnly()
        Using f = Shown()
            f.CheckBox1.Checked = False
            Raise(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
@@ -236,7 +236,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J11_ClickTakesTheBackgroundAndProcesses()
+   Public Sub ClickTakesTheBackgroundAndProcesses()
        Using f = Shown()
            f.CheckBox1.Checked = False
            Raise(f.PictureBox1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 6, 6, 0))
@@ -270,7 +270,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J12_SaveWritesTheProcessedImageAsA24BitBmpUnderTheSuggestedNewName()
+   Public Sub SaveWritesTheProcessedImageAsA24BitBmpUnderTheSuggestedNewName()
        Dim path = Banded()
        Dim dib = IO.Path.ChangeExtension(path, ".dib")
        IO.File.Copy(path, dib)
@@ -310,7 +310,7 @@ Public Class Form1Tests
    End Sub
 
    <Fact>
-   Public Sub J13_QuitClosesTheWindow()
+   Public Sub QuitClosesTheWindow()
        Dim f = Shown()
        f.Button3.PerformClick()
        Assert.True(f.IsDisposed)
